@@ -72,7 +72,7 @@ Public Class Form1
         Dim filedata As String = ""
         ' This relative path resolves against the startup folder set at the top of this method.
         ' The utils folder must exist, or the write below throws.
-        If (System.IO.File.Exists("utils\nb.conf")) Then
+        If (System.IO.File.Exists(CurDir() + "\utils\nb.conf")) Then
             filedata = System.IO.File.ReadAllText("utils\nb.conf")
         Else
             filedata = "ram_i=FF0000" + vbNewLine + "ram_f=FFFFFF" + vbNewLine + "emu_cmd=emu\gens.exe" + vbNewLine + "auto_dec=1" + vbNewLine + "sv_c=1" + vbNewLine
@@ -821,7 +821,7 @@ Public Class Form1
 
             ' The compiler is run from utils so that its relative includes resolve there.
             ShellCmdPrc.StartInfo.FileName = My.Computer.FileSystem.CombinePath(Application.StartupPath, "utils\nextbasic.exe") ' aponta para o compilador
-            ShellCmdPrc.StartInfo.WorkingDirectory = My.Computer.FileSystem.CombinePath(Application.StartupPath, "utils\") 'aponta para o diretorio raiz de NEXTBasic ( funções de inlcude )
+            ShellCmdPrc.StartInfo.WorkingDirectory = My.Computer.FileSystem.CombinePath(Application.StartupPath, "utils") 'aponta para o diretorio raiz de NEXTBasic ( funções de inlcude )
 
             ' Example with the default config: -rFF0000 -sFFFFFF -v -a "C:\proj\game.p". When
             ' auto_dec=0 leaves autodec empty, two spaces come before the quoted path.
@@ -956,7 +956,7 @@ Public Class Form1
         ' Only this tool gets utils as its working directory; the other tools inherit the current
         ' directory.
         psinfo.FileName = Path.Combine(Application.StartupPath, "utils\VDP_Config_Tool.exe")
-        psinfo.WorkingDirectory = Path.Combine(Application.StartupPath, "utils\")
+        psinfo.WorkingDirectory = Path.Combine(Application.StartupPath, "utils")
 
         Process.Start(psinfo)
     End Sub

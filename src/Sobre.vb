@@ -1,0 +1,3 @@
+Public Class Sobre
+
+End Class
