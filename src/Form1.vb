@@ -928,6 +928,7 @@ Public Class Form1
                 ' above.
                 Application.DoEvents()
             Loop While Not proc.HasExited
+            proc.WaitForExit()
 
 
         End Using
