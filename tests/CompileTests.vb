@@ -33,11 +33,7 @@ Public Class CompileTests
                 Dim form As Form1 = Start()
                 form.Scintilla1.Text = ""
                 Dim status As String = form.ToolStripStatusLabel1.Text
-                Dim message As String = ""
-                Answer(Sub(box)
-                           message = box.Controls.OfType(Of Label)().FirstOrDefault()?.Text & box.Text
-                           Press("OK")(box)
-                       End Sub)
+                Answer(Press("OK"))
                 form.ToolStripButton5.PerformClick()
                 Assert.Contains("Erro: nenhum código", form.RichTextBox1.Text)
                 Assert.Equal(status, form.ToolStripStatusLabel1.Text)
@@ -98,6 +94,27 @@ Public Class CompileTests
                        End Sub)
                 form.OpçõesToolStripMenuItem.PerformClick()
                 Assert.Equal({"0000FF"}, shown)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub Opcoes_RamFieldsRefuseANonHexKey_AndLetBackspaceThrough()
+        Run(Sub()
+                Dim form As Form1 = Start()
+                Dim refused As New List(Of Boolean)
+                Answer(Sub(box)
+                           Dim options As Opcoes = DirectCast(box, Opcoes)
+                           For Each field In {options.TextBox1, options.TextBox2}
+                               For Each c In {"g"c, "A"c, ChrW(Keys.Back)}
+                                   Dim e As New KeyPressEventArgs(c)
+                                   Raise(field, "OnKeyPress", e)
+                                   refused.Add(e.Handled)
+                               Next
+                           Next
+                           box.Close()
+                       End Sub)
+                form.OpçõesToolStripMenuItem.PerformClick()
+                Assert.Equal({True, False, False, True, False, False}, refused)
             End Sub)
     End Sub
 
