@@ -170,6 +170,7 @@ Partial Class Form1
         Me.ToolStripTextBox1.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.ToolStripTextBox1.Name = "ToolStripTextBox1"
         Me.ToolStripTextBox1.Size = New System.Drawing.Size(200, 25)
+        Me.ToolStripTextBox1.TextBox.MinimumSize = New System.Drawing.Size(200, 0)
         '
         'ToolStripButton5
         '
