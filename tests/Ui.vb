@@ -44,6 +44,7 @@ Module Ui
                                          For Each form In Application.OpenForms.Cast(Of Form)().ToList()
                                              form.Dispose()
                                          Next
+                                         WaitForChildren()
                                      End Try
                                  End Sub)
         thread.SetApartmentState(ApartmentState.STA)
@@ -117,11 +118,22 @@ Module Ui
         editor.Select(start, 0)
     End Function
 
-    Function WaitFor(path As String) As String
+    ' The programs the form started end before the test does: Mono aborts when it exits while
+    ' it still waits for one.
+    Private Sub WaitForChildren()
         For i = 1 To 100
-            If File.Exists(path) Then Return File.ReadAllText(path)
+            If Directory.GetDirectories("/proc/self/task").All(Function(task) File.ReadAllText(task & "/children") = "") Then Return
             Thread.Sleep(50)
         Next
-        Return ""
+    End Sub
+
+    ' What a started program has written to this file, once it has.
+    Function WaitFor(path As String) As String
+        WaitFor = ""
+        For i = 1 To 100
+            If File.Exists(path) Then WaitFor = File.ReadAllText(path)
+            If WaitFor <> "" Then Return WaitFor
+            Thread.Sleep(50)
+        Next
     End Function
 End Module

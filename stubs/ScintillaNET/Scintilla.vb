@@ -1,8 +1,8 @@
 ' Stand-in for the ScintillaNET editor control, which no package registry here serves and
 ' which needs a Windows DLL. A RichTextBox with only the members TalsaVik's Form1 calls:
-' editing, undo, search targets, indicators and braces (as text colours), and the
-' InsertCheck/UpdateUI events work;
-' styling, lexing, margins, markers and folding keep what they are given and draw nothing.
+' editing, undo, search targets, indicators and braces (shown as text colours) and the
+' InsertCheck and UpdateUI events work; styling, lexing, margins, markers and folding keep
+' what they are given and draw nothing.
 Public Class Scintilla
     Inherits RichTextBox
 
