@@ -313,12 +313,15 @@ Public Class Scintilla
         e.Handled = True
     End Sub
 
-    ' Typed text takes the Default style, not the colours of a brace or a mark beside it.
+    ' Typed text takes the Default style, not the colours of a brace or a mark beside it. It is
+    ' painted only then: Mono draws a line with a tab wrongly once its runs of colour are split.
     Private Sub InsertText(text As String)
         Dim position As Integer = SelectionStart
         painting = True
         SelectedText = text
-        PaintRange(position, text.Length, ForeColor)
+        Me.Select(position, text.Length)
+        If SelectionColor <> ForeColor Then PaintRange(position, text.Length, ForeColor)
+        Me.Select(position + text.Length, 0)
         painting = False
         Changed()
     End Sub
