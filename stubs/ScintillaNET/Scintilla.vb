@@ -100,9 +100,10 @@ Public Class Scintilla
 
     Public Shadows ReadOnly Property Lines(index As Integer) As Line
         Get
+            Dim all As String = Text
             Dim position As Integer = 0
             For i = 1 To index
-                position = Text.IndexOf(vbLf, position) + 1
+                position = all.IndexOf(vbLf, position) + 1
             Next
             Return New Line(position)
         End Get
