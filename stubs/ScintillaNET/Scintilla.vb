@@ -239,11 +239,12 @@ Public Class Scintilla
     End Sub
 
     Protected Overrides Sub OnTextChanged(e As EventArgs)
-        If Not (restoring OrElse Text = lastText) Then
+        Dim current As String = Text
+        If Not (restoring OrElse current = lastText) Then
             undoStack.Push(lastText)
             redoStack.Clear()
         End If
-        lastText = Text
+        lastText = current
         MyBase.OnTextChanged(e)
         Changed()
     End Sub
