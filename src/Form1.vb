@@ -632,6 +632,7 @@ Public Class Form1
                 Scintilla1.IndicatorFillRange(Scintilla1.TargetStart, Scintilla1.TargetEnd - Scintilla1.TargetStart)
                 Scintilla1.GotoPosition(Scintilla1.TargetStart)
                 last_caret_search_f = Scintilla1.TargetEnd
+                last_caret_search_t = Scintilla1.TargetStart
 
 
             End If
@@ -658,7 +659,7 @@ Public Class Form1
             Scintilla1.Indicators(INDIC_SEARCH).Alpha = 180
 
             ' src_str_old is shared with the forward search, so switching direction with the same
-            ' text resumes from this direction's saved position.
+            ' text resumes from the last match, whose position each direction saves for the other.
             If 0 = String.Compare(str_search, src_str_old, True) Then
                 ' Continuo com a mesma busca...
                 Scintilla1.TargetStart = last_caret_search_t
@@ -686,6 +687,7 @@ Public Class Form1
                 Scintilla1.GotoPosition(Scintilla1.TargetEnd - str_search.Length)
                 ' The next backward search starts at the start of this match.
                 last_caret_search_t = (Scintilla1.TargetEnd - str_search.Length)
+                last_caret_search_f = Scintilla1.TargetEnd
 
             End If
             src_str_old = str_search
@@ -866,8 +868,10 @@ Public Class Form1
             MsgBox(ShellCmdPrc.StartInfo.FileName)
             MsgBox(ShellCmdPrc.StartInfo.WorkingDirectory)
             MsgBox(ShellCmdPrc.StartInfo.Arguments)
+            Return False
+        Finally
+            ShellCmdPrc.Dispose()
         End Try
-        ShellCmdPrc.Dispose()
         Return True
     End Function
 
@@ -879,6 +883,7 @@ Public Class Form1
 
         ' Pega as precauções necessárias com relação ao stdin na string de retorno...
         Dim result As String = String.Empty
+        Dim trava_resposta As New Object ' stdout e stderr chegam por threads diferentes
 
         ' Cria uma nova instancia do processo
         Using proc As New Process
@@ -886,13 +891,17 @@ Public Class Form1
             ' contecta os delegates de output
             AddHandler proc.OutputDataReceived, Sub(sender As Object, LineOut As System.Diagnostics.DataReceivedEventArgs)
                                                     ' Append the new output data to string_resposta, adding a NewLine character.
-                                                    string_resposta += LineOut.Data + vbNewLine
+                                                    SyncLock trava_resposta
+                                                        string_resposta += LineOut.Data + vbNewLine
+                                                    End SyncLock
                                                 End Sub
             ' Stdout and stderr are appended to the same string. The final callback of each has
             ' Data as Nothing, which adds an empty line.
             AddHandler proc.ErrorDataReceived, Sub(sender As Object, LineOut As System.Diagnostics.DataReceivedEventArgs)
                                                    ' Append the new output data to string_resposta, adding a NewLine character.
-                                                   string_resposta += LineOut.Data + vbNewLine
+                                                   SyncLock trava_resposta
+                                                       string_resposta += LineOut.Data + vbNewLine
+                                                   End SyncLock
                                                End Sub
 
             ' Configurações do processo

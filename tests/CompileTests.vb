@@ -121,12 +121,21 @@ Public Class CompileTests
     <Fact>
     Sub CompilarEExecutar_StartsTheEmulatorWithRomInPlaceOfTheMark()
         Run(Sub()
-                Settings("emu_cmd=" & Emulator & " ""$rom""")
+                Settings("emu_cmd=" & Emulator & " ""$rom""|sv_c=0")
                 Dim log As String = Logged("emu/gens.log")
                 Dim form As Form1 = Start()
                 form.CompilarEExecutarToolStripMenuItem.PerformClick()
                 Assert.Contains("Executando Emulador: " & Emulator & " """ & Rom & """", form.RichTextBox1.Text)
                 Assert.Contains(Rom & ": " & New FileInfo(Rom).Length & " bytes", WaitFor(log))
+                ' The source's folder is gone, so the compile fails and the emulator is not started.
+                Dim folder As String = Beside("removida")
+                Directory.CreateDirectory(folder)
+                File.WriteAllText(Path.Combine(folder, "jogo.nbs"), "Do")
+                form = Start(commandLine:={Path.Combine(folder, "jogo.nbs")})
+                Directory.Delete(folder, True)
+                Answer(Press("OK"), Press("OK"), Press("OK"), Press("OK"))
+                form.CompilarEExecutarToolStripMenuItem.PerformClick()
+                Assert.DoesNotContain("Executando Emulador", form.RichTextBox1.Text)
             End Sub)
     End Sub
 
