@@ -15,11 +15,11 @@ Public Class Form1
     ''' <summary>
     ''' Hex value of ram_i, passed to the compiler after -r.
     ''' </summary>
-    Dim r_p As String ' [1] Cor de fundo - ram_i
+    Dim ram_i As String ' [1] Endereço inicial da RAM
     ''' <summary>
     ''' Hex value of ram_f, passed to the compiler after -s.
     ''' </summary>
-    Dim s_p As String ' [2] Cor de texto - cor de realce
+    Dim ram_f As String ' [2] Endereço final da RAM
     ''' <summary>
     ''' Either "-a" or empty, passed as-is to the compiler.
     ''' </summary>
@@ -81,8 +81,8 @@ Public Class Form1
 
         ' These defaults match the generated file. Any key that is missing or rejected keeps its
         ' default.
-        r_p = "FF0000"
-        s_p = "FFFFFF"
+        ram_i = "FF0000"
+        ram_f = "FFFFFF"
         emu_exe = "emu\gens.exe"
         autodec = "-a"
         autosave = True
@@ -98,12 +98,12 @@ Public Class Form1
                     ' Example: for "ram_i=FF0000" the index is 5 and the length is 12 - 5 - 1 = 6,
                     ' which gives "FF0000".
                     If r2.IsMatch(ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)) Then
-                        r_p = ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)
+                        ram_i = ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)
                     End If
                 ElseIf 0 = String.Compare(ret(i).Substring(0, ret(i).IndexOf("=")), "ram_f") Then
                     Dim r As New Regex("^[0-9a-fA-F]+$", RegexOptions.IgnorePatternWhitespace)
                     If r.IsMatch(ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)) Then
-                        s_p = ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)
+                        ram_f = ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)
                     End If
                 ElseIf 0 = String.Compare(ret(i).Substring(0, ret(i).IndexOf("=")), "emu_cmd") Then
                     ' emu_cmd is used verbatim and may hold the "$rom" placeholder.
@@ -827,7 +827,7 @@ Public Class Form1
 
             ' Example with the default config: -rFF0000 -sFFFFFF -v -a "C:\proj\game.p". When
             ' auto_dec=0 leaves autodec empty, two spaces come before the quoted path.
-            ShellCmdPrc.StartInfo.Arguments = "-r" + r_p + " -s" + s_p + " -v " + autodec + " """ + temp_file_path + """  "
+            ShellCmdPrc.StartInfo.Arguments = "-r" + ram_i + " -s" + ram_f + " -v " + autodec + " """ + temp_file_path + """  "
             ' UseShellExecute must be False for output redirection to work.
             ShellCmdPrc.StartInfo.UseShellExecute = False
             ShellCmdPrc.StartInfo.CreateNoWindow = True
