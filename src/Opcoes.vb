@@ -10,7 +10,7 @@ Public Class Opcoes
     Private Sub Opcoes_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The value must be one or more hex digits; an empty or non-hex address leaves the text
         ' box at its current text.
-        Dim conf_file As New Regex("^[0-9a-fA-F]+$", RegexOptions.IgnorePatternWhitespace)
+        Dim hex_valido As New Regex("^[0-9a-fA-F]+$", RegexOptions.IgnorePatternWhitespace)
         If System.IO.File.Exists(My.Computer.FileSystem.CombinePath(Application.StartupPath, "utils\nb.conf")) Then
             conf_data = System.IO.File.ReadAllText(My.Computer.FileSystem.CombinePath(Application.StartupPath, "utils\nb.conf"))
         Else
@@ -25,33 +25,33 @@ Public Class Opcoes
         ' Lines must be separated by CRLF, as both writers here produce. The trailing CRLF of the
         ' default text yields an empty last item, which the "=" test skips.
         Dim conf_lines() As String = Split(conf_data, vbCrLf)
-        For npim As Integer = 0 To UBound(conf_lines)
-            If conf_lines(npim).Contains("=") Then
+        For i As Integer = 0 To UBound(conf_lines)
+            If conf_lines(i).Contains("=") Then
                 ' The key is everything before the first "=", so a value may itself contain "=".
                 ' Keys match case-sensitively, unknown keys are skipped, and a repeated key is
                 ' applied again, so its last line wins.
-                Select Case String.Compare(conf_lines(npim).Substring(0, conf_lines(npim).IndexOf("=")), "ram_i")
-                    Case 0 : If conf_file.IsMatch(conf_lines(npim).Substring(conf_lines(npim).IndexOf("=") + 1, conf_lines(npim).Length - conf_lines(npim).IndexOf("=") - 1)) Then TextBox1.Text = conf_lines(npim).Substring(conf_lines(npim).IndexOf("=") + 1, conf_lines(npim).Length - conf_lines(npim).IndexOf("=") - 1)
+                Select Case String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "ram_i")
+                    Case 0 : If hex_valido.IsMatch(conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)) Then TextBox1.Text = conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)
                     Case Else
-                        Select Case String.Compare(conf_lines(npim).Substring(0, conf_lines(npim).IndexOf("=")), "ram_f")
-                            Case 0 : If conf_file.IsMatch(conf_lines(npim).Substring(conf_lines(npim).IndexOf("=") + 1, conf_lines(npim).Length - conf_lines(npim).IndexOf("=") - 1)) Then TextBox2.Text = conf_lines(npim).Substring(conf_lines(npim).IndexOf("=") + 1, conf_lines(npim).Length - conf_lines(npim).IndexOf("=") - 1)
+                        Select Case String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "ram_f")
+                            Case 0 : If hex_valido.IsMatch(conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)) Then TextBox2.Text = conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)
                             Case Else
-                                Select Case String.Compare(conf_lines(npim).Substring(0, conf_lines(npim).IndexOf("=")), "emu_cmd")
-                                    Case 0 : TextBox3.Text = conf_lines(npim).Substring(conf_lines(npim).IndexOf("=") + 1, conf_lines(npim).Length - conf_lines(npim).IndexOf("=") - 1)
+                                Select Case String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "emu_cmd")
+                                    Case 0 : TextBox3.Text = conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)
                                     Case Else
-                                        Select Case String.Compare(conf_lines(npim).Substring(0, conf_lines(npim).IndexOf("=")), "auto_dec")
+                                        Select Case String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "auto_dec")
                                             Case 0
                                                 ' Only the exact value "0" clears the box; any other
                                                 ' value, even an empty one, checks it.
-                                                If String.Compare(conf_lines(npim).Substring(conf_lines(npim).IndexOf("=") + 1, conf_lines(npim).Length - conf_lines(npim).IndexOf("=") - 1), "0") = 0 Then
+                                                If String.Compare(conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1), "0") = 0 Then
                                                     CheckBox1.Checked = False
                                                 Else
                                                     CheckBox1.Checked = True
                                                 End If
                                             Case Else
-                                                Select Case String.Compare(conf_lines(npim).Substring(0, conf_lines(npim).IndexOf("=")), "sv_c")
+                                                Select Case String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "sv_c")
                                                     Case 0
-                                                        If String.Compare(conf_lines(npim).Substring(conf_lines(npim).IndexOf("=") + 1, conf_lines(npim).Length - conf_lines(npim).IndexOf("=") - 1), "0") = 0 Then
+                                                        If String.Compare(conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1), "0") = 0 Then
                                                             CheckBox2.Checked = False
                                                         Else
                                                             CheckBox2.Checked = True
@@ -82,8 +82,8 @@ Public Class Opcoes
     ''' <summary>
     ''' Writes "1" or "0", the pair Load reads back.
     ''' </summary>
-    Private Function return_chr(ByVal booooo As Boolean) As String
-        If booooo Then
+    Private Function return_chr(ByVal valor As Boolean) As String
+        If valor Then
             Return "1"
         Else
             Return "0"
