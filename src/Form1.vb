@@ -644,10 +644,8 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
-        Dim continua_busca As Boolean
         Dim str_search As String = ToolStripTextBox1.Text
         Dim INDIC_SEARCH As Integer = 8
-        continua_busca = False
         If Not String.IsNullOrEmpty(str_search) Then
             ' Configurações do indicador de busca ###
             Scintilla1.IndicatorCurrent = INDIC_SEARCH
@@ -666,7 +664,6 @@ Public Class Form1
                 ' A target whose start lies after its end makes SearchInTarget search backwards.
                 Scintilla1.TargetEnd = 0
                 Scintilla1.SearchFlags = SearchFlags.WholeWord
-                continua_busca = True
             Else
                 ' faz a busca normalmente
                 Scintilla1.TargetStart = Scintilla1.CurrentPosition
@@ -881,8 +878,6 @@ Public Class Form1
         ' Variável responsável por capturar a resposta do comando...
         Dim string_resposta As String = String.Empty
 
-        ' Pega as precauções necessárias com relação ao stdin na string de retorno...
-        Dim result As String = String.Empty
         Dim trava_resposta As New Object ' stdout e stderr chegam por threads diferentes
 
         ' Cria uma nova instancia do processo
