@@ -266,7 +266,7 @@ Public Class Form1
 
 
         ' Reset default folding markers colors...
-        For i = 25 To 31
+        For i = Marker.FolderEnd To Marker.FolderOpen
             Scintilla1.Markers(i).SetForeColor(SystemColors.ControlLightLight)
             Scintilla1.Markers(i).SetBackColor(SystemColors.ControlDark)
 
@@ -290,11 +290,10 @@ Public Class Form1
 
 
         ' --- estilo do realce de conchetes (correspondente / sem correspondência) ---
-        Scintilla1.Styles(34).BackColor = Color.LightGray
-        ' Styles 34 and 35 are the brace-match and brace-mismatch styles used by BraceHighlight
-        ' and BraceBadLight in UpdateUI.
-        Scintilla1.Styles(34).ForeColor = Color.BlueViolet
-        Scintilla1.Styles(35).ForeColor = Color.Red
+        Scintilla1.Styles(Style.BraceLight).BackColor = Color.LightGray
+        ' These are the styles used by BraceHighlight and BraceBadLight in UpdateUI.
+        Scintilla1.Styles(Style.BraceLight).ForeColor = Color.BlueViolet
+        Scintilla1.Styles(Style.BraceBad).ForeColor = Color.Red
 
         ' These handlers are attached here rather than through Handles. A second call to
         ' config_scintila would attach them twice.

@@ -180,11 +180,11 @@ Public Class Scintilla
     End Function
 
     Public Sub BraceHighlight(position1 As Integer, position2 As Integer)
-        PaintBraces(Styles(34), position1, position2)
+        PaintBraces(Styles(Style.BraceLight), position1, position2)
     End Sub
 
     Public Sub BraceBadLight(position As Integer)
-        PaintBraces(Styles(35), position)
+        PaintBraces(Styles(Style.BraceBad), position)
     End Sub
 
     Private Sub PaintBraces(braceStyle As Style, ParamArray positions As Integer())

@@ -4,6 +4,8 @@
 Public Class Style
     Public Const [Default] As Integer = 32
     Public Const LineNumber As Integer = 33
+    Public Const BraceLight As Integer = 34
+    Public Const BraceBad As Integer = 35
 
     Public Property Font As String = "Courier New"
     Public Property Size As Integer = 10
