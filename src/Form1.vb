@@ -420,7 +420,7 @@ Public Class Form1
         If MsgBox("Deseja fechar o Projeto atual? Alterações não salvas serão perdidas.", vbYesNo) = MsgBoxResult.Yes Then
             ' With no file, builds use this default path, e.g. <startup>\bs_rom.p and
             ' <startup>\bs_rom.bin.
-            source_file_path = My.Computer.FileSystem.CombinePath(Application.StartupPath, "bs_rom.sbs")
+            source_file_path = My.Computer.FileSystem.CombinePath(Application.StartupPath, "bs_rom.nbs")
             projeto_carregado = False
             Scintilla1.Text = ""
             ToolStripStatusLabel1.Text = "Projeto fechado... "
@@ -447,7 +447,7 @@ Public Class Form1
     Private Sub NovoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NovoToolStripMenuItem.Click
         If MsgBox("Descartar projeto atual? Alterações não salvas serão perdidas.", vbYesNo) = MsgBoxResult.Yes Then
             ' The same default-path reset as closing a project.
-            source_file_path = My.Computer.FileSystem.CombinePath(Application.StartupPath, "bs_rom.sbs")
+            source_file_path = My.Computer.FileSystem.CombinePath(Application.StartupPath, "bs_rom.nbs")
             projeto_carregado = False
             Scintilla1.Text = ""
             ToolStripStatusLabel1.Text = "Novo Source File Criado"
@@ -585,7 +585,7 @@ Public Class Form1
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         If MsgBox("Descartar projeto atual? Alterações não salvas serão perdidas.", vbYesNo) = MsgBoxResult.Yes Then
-            source_file_path = My.Computer.FileSystem.CombinePath(Application.StartupPath, "bs_rom.sbs")
+            source_file_path = My.Computer.FileSystem.CombinePath(Application.StartupPath, "bs_rom.nbs")
             projeto_carregado = False
             Scintilla1.Text = ""
             ToolStripStatusLabel1.Text = "Novo Source File Criado"
