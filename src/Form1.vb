@@ -87,38 +87,38 @@ Public Class Form1
         autodec = "-a"
         autosave = True
         ' Lines are split on CR LF only, so a file with bare LF endings reads as a single line.
-        Dim ret As String() = Split(filedata, vbNewLine)
-        For i = 0 To UBound(ret)
-            If ret(i).Contains("=") Then
+        Dim conf_lines As String() = Split(filedata, vbNewLine)
+        For i = 0 To UBound(conf_lines)
+            If conf_lines(i).Contains("=") Then
                 ' The key is the text before the first "=". The comparison is exact and
                 ' case-sensitive, so "RAM_I" or a padded key is ignored.
-                If 0 = String.Compare(ret(i).Substring(0, ret(i).IndexOf("=")), "ram_i") Then
+                If 0 = String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "ram_i") Then
                     ' The value must be one or more hex digits, or the default stays.
-                    Dim r2 As New Regex("^[0-9a-fA-F]+$", RegexOptions.IgnorePatternWhitespace)
+                    Dim hex_valido As New Regex("^[0-9a-fA-F]+$", RegexOptions.IgnorePatternWhitespace)
                     ' Example: for "ram_i=FF0000" the index is 5 and the length is 12 - 5 - 1 = 6,
                     ' which gives "FF0000".
-                    If r2.IsMatch(ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)) Then
-                        ram_i = ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)
+                    If hex_valido.IsMatch(conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)) Then
+                        ram_i = conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)
                     End If
-                ElseIf 0 = String.Compare(ret(i).Substring(0, ret(i).IndexOf("=")), "ram_f") Then
-                    Dim r As New Regex("^[0-9a-fA-F]+$", RegexOptions.IgnorePatternWhitespace)
-                    If r.IsMatch(ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)) Then
-                        ram_f = ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)
+                ElseIf 0 = String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "ram_f") Then
+                    Dim hex_valido As New Regex("^[0-9a-fA-F]+$", RegexOptions.IgnorePatternWhitespace)
+                    If hex_valido.IsMatch(conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)) Then
+                        ram_f = conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)
                     End If
-                ElseIf 0 = String.Compare(ret(i).Substring(0, ret(i).IndexOf("=")), "emu_cmd") Then
+                ElseIf 0 = String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "emu_cmd") Then
                     ' emu_cmd is used verbatim and may hold the "$rom" placeholder.
-                    emu_exe = ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1)
-                ElseIf 0 = String.Compare(ret(i).Substring(0, ret(i).IndexOf("=")), "auto_dec") Then
+                    emu_exe = conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1)
+                ElseIf 0 = String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "auto_dec") Then
                     ' Only an exact "0" turns the flag off; any other value, including empty,
                     ' keeps "-a".
-                    If 0 = String.Compare(ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1), "0") Then
+                    If 0 = String.Compare(conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1), "0") Then
                         autodec = ""
                     Else
                         autodec = "-a"
                     End If
-                ElseIf 0 = String.Compare(ret(i).Substring(0, ret(i).IndexOf("=")), "sv_c") Then
+                ElseIf 0 = String.Compare(conf_lines(i).Substring(0, conf_lines(i).IndexOf("=")), "sv_c") Then
                     ' Only an exact "0" turns autosave off.
-                    If 0 = String.Compare(ret(i).Substring(ret(i).IndexOf("=") + 1, ret(i).Length - ret(i).IndexOf("=") - 1), "0") Then
+                    If 0 = String.Compare(conf_lines(i).Substring(conf_lines(i).IndexOf("=") + 1, conf_lines(i).Length - conf_lines(i).IndexOf("=") - 1), "0") Then
                         autosave = False
                     Else
                         autosave = True
